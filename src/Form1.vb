@@ -18,6 +18,9 @@ Public Class Form1
     Sub New()
         MyBase.New()
         InitializeComponent()
+        ' Under Mono a TextBox brings its own edit menu, which would hide ContextMenuStrip1's "Add folder".
+        txtRootFolder.ContextMenu = Nothing
+        txtSnydFolder.ContextMenu = Nothing
         totalFilesInRoot = 0
         changedFiles = 0
         btnSTOP.Enabled = False
@@ -235,9 +238,11 @@ Start:
                     Beep()
                     MsgBox("You need to enter an appropiate time.", MsgBoxStyle.Exclamation)
                 End If
-            Loop While (Not IsDate(UpdateIntervalTimeOfDay_) And Not InStr(UpdateIntervalTimeOfDay_, ":"))
+            Loop Until IsDate(UpdateIntervalTimeOfDay_) And InStr(UpdateIntervalTimeOfDay_, ":")
             lclYesORNO = MsgBox("The next backup is every " & UpdateIntervalDays_ & " days." & Chr(13) & "Next update at " & alarmtime.ToString & Chr(13) & Chr(13) & "Is everything correct?", MsgBoxStyle.YesNo, "Exit Quetion")
         Else
+            ' A number out of range is refused with the same message; other text had it above.
+            If IsNumeric(Inputtedweekinterval) Then MsgBox("Please enter only a number from 1 to 99", MsgBoxStyle.Exclamation)
             GoTo Start
         End If
         ' "No" repeats both questions. The values already entered have been stored in the fields.
@@ -344,11 +349,11 @@ Start:
                     FolderError = True
                     Exit Sub
                 Catch ex As System.Security.SecurityException
-                    ErrorString = "You do not have permissions for " + file.FullName + Chr(13)
+                    ErrorString += "You do not have permissions for " + file.FullName + Chr(13)
                 Catch ex As System.IO.PathTooLongException
-                    ErrorString = "Final Path (over 248 chr) too long for: " + destFileName + Chr(13)
+                    ErrorString += "Final Path (over 248 chr) too long for: " + destFileName + Chr(13)
                 Catch ex As Exception
-                    ErrorString = "Could not copy " + file.FullName + " because " + ex.Message + Chr(13)
+                    ErrorString += "Could not copy " + file.FullName + " because " + ex.Message + Chr(13)
                 End Try
             Else
                 'An exisiting copy of this file exists check the dates
@@ -356,8 +361,9 @@ Start:
                               System.IO.File.GetLastWriteTime(destFileName)) > 0 Then
                     destFile = New System.IO.FileInfo(destFileName)
                     Try
+                        ' Kept for every file, read-only or not: the copy below receives its own source's attributes.
+                        FileAttributesSOURCE = file.Attributes
                         If InStr(file.Attributes.ToString, "ReadOnly") > 0 Then ' Check to see if ReadOnly Attribute, Default is False
-                            FileAttributesSOURCE = file.Attributes
                             file.Attributes = IO.FileAttributes.Normal
                             RootProtectedSource = True
                         Else
@@ -384,11 +390,11 @@ Start:
                             file.Attributes = FileAttributesSOURCE
                         End If
                     Catch ex As System.Security.SecurityException
-                        ErrorString = "You do not have permissions for " + file.FullName + Chr(13)
+                        ErrorString += "You do not have permissions for " + file.FullName + Chr(13)
                     Catch ex As System.IO.PathTooLongException
-                        ErrorString = "Final Path (over 248 chr) too long for: " + destFileName + Chr(13)
+                        ErrorString += "Final Path (over 248 chr) too long for: " + destFileName + Chr(13)
                     Catch ex As Exception
-                        ErrorString = "Could not copy " + file.FullName + " because " + ex.Message + Chr(13)
+                        ErrorString += "Could not copy " + file.FullName + " because " + ex.Message + Chr(13)
                     End Try
                 End If
             End If
