@@ -55,10 +55,10 @@ Friend Module FormDriver
     End Function
 
     ''' <summary>
-    ''' Raises an event as Windows Forms does, through the sender's own On... method.
+    ''' Raises an event as Windows Forms does, through the sender's own On... or WndProc method.
     ''' </summary>
-    Public Sub Raise(sender As Object, method As String, e As EventArgs)
-        sender.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sender, {e})
+    Public Sub Raise(sender As Object, method As String, ParamArray e As Object())
+        sender.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sender, e)
     End Sub
 
     ''' <summary>
