@@ -55,6 +55,9 @@ Public Class Form1
 
         ' Create the NotifyIcon.
         Me.notifyIcon1 = New System.Windows.Forms.NotifyIcon(Me.components)
+        ' Mono's NotifyIcon ignores the container it is given: add it, so that it is disposed with the form
+        ' and not left to its finalizer, which hangs the program's exit.
+        Me.components.Add(Me.notifyIcon1)
 
         Me.notifyIcon1.Icon = New System.Drawing.Icon(My.Resources.Resources.arrow_for_icon, My.Resources.Resources.arrow_for_icon.Size)
 
