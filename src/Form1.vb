@@ -154,20 +154,23 @@ Public Class Form1
         Beep()
         Beep()
         ' Timer1 ticks every 3600000 ms (one hour), so the backup starts at the first tick at or
-        ' after alarmtime, up to an hour late.
-        If DateTime.Now.CompareTo(alarmtime) >= 0 Then
+        ' after alarmtime, up to an hour late. btnRUN is disabled while a run goes on, and a tick
+        ' that its DoEvents lets in starts no second run inside it.
+        If DateTime.Now.CompareTo(alarmtime) >= 0 And btnRUN.Enabled Then
             Me.Visible = True
             Me.WindowState = FormWindowState.Normal
             RUN_CLICK_MANAGER()
             ' FolderError is set False only once RUN_CLICK_MANAGER passes its folder checks. The
-            ' early exits for empty or identical paths leave it at its previous value, which
+            ' early exits for empty, identical or nested paths leave it at its previous value, which
             ' starts as True.
             If FolderError = False Then
                 Threading.Thread.Sleep(1000)
                 ' The next time is counted from the previous alarmtime, not from now. Example:
-                ' alarmtime Mon 12:00 with 7 days gives the next Mon 12:00. If UpdateIntervalDays_
-                ' is 0, alarmtime does not move and the backup repeats on every tick.
-                alarmtime = alarmtime.AddDays(UpdateIntervalDays_)
+                ' alarmtime Mon 12:00 with 7 days gives the next Mon 12:00 that is still to come. If
+                ' UpdateIntervalDays_ is 0, alarmtime does not move and the backup repeats on every tick.
+                Do
+                    alarmtime = alarmtime.AddDays(UpdateIntervalDays_)
+                Loop While alarmtime <= DateTime.Now And UpdateIntervalDays_ > 0
                 Me.WindowState = FormWindowState.Minimized
                 Me.Visible = False
             Else
@@ -207,6 +210,7 @@ Start:
         Else
             Inputtedweekinterval = InputBox("The next backup is " & alarmtime.ToString & Chr(13) & Chr(13) & "Please enter backup Interval in Days.", "Backup Interval in Days", 7)
         End If
+        If Inputtedweekinterval = "" Then Exit Sub 'Cancel
 
         If IsError(Inputtedweekinterval) Then
             Beep()
@@ -231,6 +235,7 @@ Start:
             alarmtime = Now.AddDays(WeekInterval)
             Do
                 UpdateIntervalTimeOfDay_ = InputBox("Enter a time of Day for the Automatic Backup", "Time of Day", "12:00")
+                If UpdateIntervalTimeOfDay_ = "" Then Exit Sub 'Cancel
                 ' InStr gives 0 when ":" is absent, so this requires both a valid date and a
                 ' colon.
                 If IsDate(UpdateIntervalTimeOfDay_) And InStr(UpdateIntervalTimeOfDay_, ":") Then
@@ -344,9 +349,6 @@ Start:
                     ' Copy the source time onto the copy, so the newer-than check in the Else
                     ' branch stays false until the source changes again.
                     System.IO.File.SetLastWriteTime(destFileName, file.LastWriteTime)
-                    If RootProtectedSource Then 'Reset File Attributes to the way they were
-                        file.Attributes = FileAttributesSOURCE
-                    End If
                 Catch ex As InsufficientMemoryException '1) Error on Empty Drives
                     MsgBox("WARNING: No memory on Drive Left!!!!!", MsgBoxStyle.Critical)
                     FolderError = True
@@ -357,6 +359,10 @@ Start:
                     ErrorString += "Final Path (over 248 chr) too long for: " + destFileName + Chr(13)
                 Catch ex As Exception
                     ErrorString += "Could not copy " + file.FullName + " because " + ex.Message + Chr(13)
+                Finally
+                    If RootProtectedSource Then 'Reset File Attributes to the way they were, also when the copy failed
+                        file.Attributes = FileAttributesSOURCE
+                    End If
                 End Try
             Else
                 'An exisiting copy of this file exists check the dates
@@ -388,16 +394,17 @@ Start:
                             System.IO.File.SetLastWriteTime(destFileName, file.LastWriteTime)
                             destFile.Attributes = FileAttributesSOURCE
                         End If
-                        'Always Set Root File Back to original Attribute
-                        If RootProtectedSource Then 'Reset File Attributes to the way they were
-                            file.Attributes = FileAttributesSOURCE
-                        End If
                     Catch ex As System.Security.SecurityException
                         ErrorString += "You do not have permissions for " + file.FullName + Chr(13)
                     Catch ex As System.IO.PathTooLongException
                         ErrorString += "Final Path (over 248 chr) too long for: " + destFileName + Chr(13)
                     Catch ex As Exception
                         ErrorString += "Could not copy " + file.FullName + " because " + ex.Message + Chr(13)
+                    Finally
+                        'Always Set Root File Back to original Attribute, also when the copy failed
+                        If RootProtectedSource Then 'Reset File Attributes to the way they were
+                            file.Attributes = FileAttributesSOURCE
+                        End If
                     End Try
                 End If
             End If
@@ -412,9 +419,8 @@ Start:
             RaiseEvent progressLevel(changedFiles / totalFilesInRoot * 100)
             System.Windows.Forms.Application.DoEvents()
             ' DoEvents above is what lets a STOP click set Abort during the run. Exiting returns
-            ' only from this level; callers still loop over their remaining subfolders, and each
-            ' of those stops after its first file while Abort stays True. Abort is cleared only
-            ' after the whole run, in RUN_CLICK_MANAGER.
+            ' only from this level; callers check Abort before each of their remaining subfolders
+            ' and return too. Abort is cleared only after the whole run, in RUN_CLICK_MANAGER.
             If Abort Then
                 FolderError = True
                 Exit Sub
@@ -423,7 +429,13 @@ Start:
 
         'Go through all the folders
         For Each dir In sourceDir.GetDirectories()
-            SynchronizeDirectory(dir, System.IO.Path.Combine(destDirName, dir.Name))
+            If Abort Then Exit Sub
+            ' A subfolder that may not be read is reported with the copy errors, and the run goes on.
+            Try
+                SynchronizeDirectory(dir, System.IO.Path.Combine(destDirName, dir.Name))
+            Catch ex As UnauthorizedAccessException
+                ErrorString += "You do not have permissions for " + dir.FullName + Chr(13)
+            End Try
         Next
 
     End Sub
@@ -437,7 +449,10 @@ Start:
         totalFilesInRoot += dir.GetFileSystemInfos.Length
         Dim folder As System.IO.DirectoryInfo
         For Each folder In dir.GetDirectories
-            CountAllFilesInRoot(folder)
+            Try
+                CountAllFilesInRoot(folder)
+            Catch ex As UnauthorizedAccessException 'Not counted: SynchronizeDirectory reports it
+            End Try
         Next
         '********************************************************************
     End Sub
@@ -447,14 +462,20 @@ Start:
             MsgBox("Error: the source and destination directory are the same!", MsgBoxStyle.Exclamation, "Same Directories")
             Exit Sub
         End If
+        ' A backup inside the source would be copied into itself, level after level.
+        If txtSnydFolder.Text.StartsWith(txtRootFolder.Text.TrimEnd("\"c) & "\", StringComparison.OrdinalIgnoreCase) Then
+            MsgBox("Error: the destination directory is inside the source directory!", MsgBoxStyle.Exclamation, "Same Directories")
+            Exit Sub
+        End If
         If Not My.Computer.FileSystem.DirectoryExists(txtRootFolder.Text) Then
             MsgBox("Text in Root Folder box is not a folder or folder does not exist!", MsgBoxStyle.Critical)
             FolderError = True
             Exit Sub
         End If
         ' Only the parent of the backup path has to exist, because SynchronizeDirectory creates
-        ' the backup folder itself. Example: "D:\Backup\Docs" checks "D:\Backup".
-        Dim ParentFolderOfSnyc As String = Mid(txtSnydFolder.Text, 1, InStrRev(txtSnydFolder.Text, "\") - 1) 'Find parent folder
+        ' the backup folder itself. Example: "D:\Backup\Docs" checks "D:\Backup". A path with no "\"
+        ' gives "", which is no folder.
+        Dim ParentFolderOfSnyc As String = Mid(txtSnydFolder.Text, 1, Math.Max(0, InStrRev(txtSnydFolder.Text, "\") - 1)) 'Find parent folder
         If Not My.Computer.FileSystem.DirectoryExists(ParentFolderOfSnyc) Then
             MsgBox("Text in Snyc Folder box is not a folder or folder does not exist!" & Chr(13) & _
                    "If you are trying to make a new folder, it must be made in an exisiting folder first!", MsgBoxStyle.Critical)
@@ -523,7 +544,7 @@ Start:
 
 
     Private Sub ContextMenuStrip1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuStrip1.Click
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub 'Cancel leaves the box as it is
         ' ContextMenuStrip1 is shared by both text boxes, and SourceControl tells which one opened
         ' it.
         If ContextMenuStrip1.SourceControl.Name = txtRootFolder.Name Then

@@ -3,7 +3,7 @@
 ''' <summary>
 ''' Answers the dialogs that MsgBox, InputBox and the folder browser open while a test's call runs, as a
 ''' user would: a Windows Forms timer finds the open dialog, keeps its text, types the next answer into
-''' its box and presses OK, or presses the button that the answer names (a lone button needs no answer).
+''' its box and presses OK (Cancel when that is the answer), or presses the button that the answer names (a lone button needs no answer).
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
@@ -28,7 +28,7 @@ Friend Class Dialogs
                 dialog.Close()
                 Throw New InvalidOperationException("No answer left for: " & Shown.Last())
             End If
-            If box IsNot Nothing Then
+            If box IsNot Nothing And answer <> "Cancel" Then
                 box.Text = answer
                 answer = "OK"
             End If

@@ -49,7 +49,10 @@ Public Class MenuTests
     <Fact>
     Public Sub SetAutomaticBackupTime_RefusesWrongInputAndAsksAgain()
         Dim f = OpenForm1()
-        Using answers As New Dialogs("0", "abc", "7", "noon", "1/2", "14:00", "No", "3", "9:30", "Yes")
+        Using answers As New Dialogs("Cancel", "7", "Cancel", "0", "abc", "7", "noon", "1/2", "14:00", "No", "3", "9:30", "Yes")
+            ' Cancel at either question leaves Set Automatic Backup Time.
+            f.menuItem2.PerformClick()
+            f.menuItem2.PerformClick()
             f.menuItem2.PerformClick()
             Assert.Equal(2, answers.Shown.Where(Function(s) s = "Please enter only a number from 1 to 99").Count())
             Assert.Equal(2, answers.Shown.Where(Function(s) s = "You need to enter an appropiate time.").Count())

@@ -8,10 +8,22 @@ Public Class ReadOnlyTests
         Dim source = NewFolder(), backup = NewFolder() & "\backup"
         WriteFile(source & "\r.txt", "r", #1/1/2020#)
         File.SetAttributes(source & "\r.txt", FileAttributes.ReadOnly)
-        Using f = OpenForm1(source, backup)
+        Using f = OpenForm1(source, backup), answers As New Dialogs()
             f.btnRUN.PerformClick()
             Assert.Equal("r", File.ReadAllText(backup & "\r.txt"))
             Assert.True(IsReadOnly(source & "\r.txt"))
+
+            ' Two read-only sources whose copies fail: a new copy into a missing folder, a newer one onto a full drive.
+            WriteFile(source & "\n.txt", "n", #1/1/2099#)
+            WriteFile(source & "\u.txt", "u", #1/1/2099#)
+            Process.Start("ln", "-s /nonexistent/n.txt " & (backup & "\n.txt").Replace("\", "/")).WaitForExit()
+            Process.Start("ln", "-s /dev/full " & (backup & "\u.txt").Replace("\", "/")).WaitForExit()
+            File.SetAttributes(source & "\n.txt", FileAttributes.ReadOnly)
+            File.SetAttributes(source & "\u.txt", FileAttributes.ReadOnly)
+            f.btnRUN.PerformClick()
+            Assert.Contains("Could not copy", Assert.Single(answers.Shown))
+            Assert.True(IsReadOnly(source & "\n.txt"))
+            Assert.True(IsReadOnly(source & "\u.txt"))
         End Using
     End Sub
 

@@ -41,11 +41,17 @@ Public Class SynchronizeTests
             f.txtRootFolder.Text = source
             f.txtSnydFolder.Text = parent & "\none\backup"
             f.btnRUN.PerformClick()
+            f.txtSnydFolder.Text = "backup"
+            f.btnRUN.PerformClick()
+            f.txtSnydFolder.Text = source & "\backup"
+            f.btnRUN.PerformClick()
 
-            Assert.Equal(3, answers.Shown.Count)
+            Assert.Equal(5, answers.Shown.Count)
             Assert.Equal("Error: the source and destination directory are the same!", answers.Shown(0))
             Assert.StartsWith("Text in Root Folder box is not a folder", answers.Shown(1))
             Assert.StartsWith("Text in Snyc Folder box is not a folder", answers.Shown(2))
+            Assert.StartsWith("Text in Snyc Folder box is not a folder", answers.Shown(3))
+            Assert.Equal("Error: the destination directory is inside the source directory!", answers.Shown(4))
             Assert.Empty(Directory.GetFileSystemEntries(parent))
             Assert.Single(Directory.GetFileSystemEntries(source))
         End Using
