@@ -70,6 +70,13 @@ Friend Module FormDriver
         Return folder.Replace("/", "\")
     End Function
 
+    ''' <summary>
+    ''' Makes name, typed Windows-style, a symbolic link to target, e.g. /dev/full for a full drive.
+    ''' </summary>
+    Public Sub Link(name As String, target As String)
+        Process.Start("ln", "-s " & target & " " & name.Replace("\", "/")).WaitForExit()
+    End Sub
+
     Public Sub WriteFile(name As String, text As String, lastWrite As Date)
         File.WriteAllText(name, text)
         File.SetLastWriteTime(name, lastWrite)

@@ -16,8 +16,8 @@ Public Class ReadOnlyTests
             ' Two read-only sources whose copies fail: a new copy into a missing folder, a newer one onto a full drive.
             WriteFile(source & "\n.txt", "n", #1/1/2099#)
             WriteFile(source & "\u.txt", "u", #1/1/2099#)
-            Process.Start("ln", "-s /nonexistent/n.txt " & (backup & "\n.txt").Replace("\", "/")).WaitForExit()
-            Process.Start("ln", "-s /dev/full " & (backup & "\u.txt").Replace("\", "/")).WaitForExit()
+            Link(backup & "\n.txt", "/nonexistent/n.txt")
+            Link(backup & "\u.txt", "/dev/full")
             File.SetAttributes(source & "\n.txt", FileAttributes.ReadOnly)
             File.SetAttributes(source & "\u.txt", FileAttributes.ReadOnly)
             f.btnRUN.PerformClick()

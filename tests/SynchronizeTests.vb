@@ -65,7 +65,7 @@ Public Class SynchronizeTests
         WriteFile(source & "\z.txt", "z", #1/1/2099#)
         ' Backup copies that stand for a full drive make those two copies fail.
         For Each name In {"x.txt", "y.txt"}
-            Process.Start("ln", "-s /dev/full " & (backup & "\" & name).Replace("\", "/")).WaitForExit()
+            Link(backup & "\" & name, "/dev/full")
         Next
         Using f = OpenForm1(source, backup), answers As New Dialogs()
             f.btnRUN.PerformClick()
