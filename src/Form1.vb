@@ -59,7 +59,7 @@ Public Class Form1
         ' and not left to its finalizer, which hangs the program's exit.
         Me.components.Add(Me.notifyIcon1)
 
-        Me.notifyIcon1.Icon = New System.Drawing.Icon(My.Resources.Resources.arrow_for_icon, My.Resources.Resources.arrow_for_icon.Size)
+        Me.notifyIcon1.Icon = New System.Drawing.Icon(My.Resources.arrow_for_icon, My.Resources.arrow_for_icon.Size)
 
         ' The ContextMenu property sets the menu that will
         ' appear when the systray icon is right clicked.
