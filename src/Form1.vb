@@ -240,8 +240,7 @@ Start:
                 ' colon.
                 If IsDate(UpdateIntervalTimeOfDay_) And InStr(UpdateIntervalTimeOfDay_, ":") Then
                     Tempdatetime = CDate(UpdateIntervalTimeOfDay_)
-                    Dim t As New DateTime(alarmtime.Year, alarmtime.Month, alarmtime.Day, Tempdatetime.Hour, Tempdatetime.Minute, Tempdatetime.Second)
-                    alarmtime = t
+                    alarmtime = New DateTime(alarmtime.Year, alarmtime.Month, alarmtime.Day, Tempdatetime.Hour, Tempdatetime.Minute, Tempdatetime.Second)
                 Else
                     Beep()
                     MsgBox("You need to enter an appropiate time.", MsgBoxStyle.Exclamation)
@@ -267,13 +266,10 @@ Start:
         My.Settings.NextUdpate = lastupdatetime
         My.Settings.UpdateIntervalDays = UpdateIntervalDays_
         My.Settings.UpdateIntervalTimeOfDay = UpdateIntervalTimeOfDay_
-        Dim p As Point
         ' A minimized window reports a far negative location, and the form's Location is bound to
         ' this setting. Resetting it to 0,0 keeps the next start on screen.
         If My.Settings.location.X < 0 Or My.Settings.location.Y < 0 Then
-            p.X = 0
-            p.Y = 0
-            My.Settings.location = p
+            My.Settings.location = New Point(0, 0)
         End If
     End Sub
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
