@@ -1,12 +1,12 @@
 Public Class Form1
-    Public Event progressLevel(ByVal v_ As Integer)
+    Public Event progressLevel(ByVal percent As Integer)
     Dim alarmtime As DateTime
     Dim lastupdatetime As DateTime
     Dim UpdateIntervalDays_ As Integer
     Dim UpdateIntervalTimeOfDay_ As String
     Dim AutomaticBackupONOFF As String
     Dim totalFilesInRoot As Integer 'Stores # of Files in Root Folder
-    Dim changedFiles As Integer 'Stores # of Files Checked
+    Dim checkedFiles As Integer 'Stores # of Files Checked
     Dim Abort As Boolean = False 'Abort process if True
     Dim FolderError As Boolean = True 'There is a problem if True
     Dim OverwriteReadOnlyFiles As Boolean 'Setting to overwrites read-only destination files
@@ -22,7 +22,7 @@ Public Class Form1
         txtRootFolder.ContextMenu = Nothing
         txtSnydFolder.ContextMenu = Nothing
         totalFilesInRoot = 0
-        changedFiles = 0
+        checkedFiles = 0
         btnSTOP.Enabled = False
         OverwriteReadOnlyFiles = True
         ErrorString = ""
@@ -199,28 +199,28 @@ Public Class Form1
         ToggleAutoBackup()
     End Sub
     Private Sub menuItem2_Click(ByVal Sender As Object, ByVal e As EventArgs) Handles menuItem2.Click
-        Dim Inputtedweekinterval As String
-        Dim WeekInterval As Integer = -1
+        Dim InputtedDayInterval As String
+        Dim DayInterval As Integer = -1
         Dim lclYesORNO As Integer
 Start:
         ' This checks the saved My.Settings.alarmtime. The alarmtime field is written back to
         ' settings only in Form1_FormClosing.
         If DateTime.Now.CompareTo(My.Settings.alarmtime) >= 0 Then
-            Inputtedweekinterval = InputBox("The next backup time is not set." & Chr(13) & Chr(13) & "Please enter backup Interval in Days.", "Backup Interval in Days", 7)
+            InputtedDayInterval = InputBox("The next backup time is not set." & Chr(13) & Chr(13) & "Please enter backup Interval in Days.", "Backup Interval in Days", 7)
         Else
-            Inputtedweekinterval = InputBox("The next backup is " & alarmtime.ToString & Chr(13) & Chr(13) & "Please enter backup Interval in Days.", "Backup Interval in Days", 7)
+            InputtedDayInterval = InputBox("The next backup is " & alarmtime.ToString & Chr(13) & Chr(13) & "Please enter backup Interval in Days.", "Backup Interval in Days", 7)
         End If
-        If Inputtedweekinterval = "" Then Exit Sub 'Cancel
+        If InputtedDayInterval = "" Then Exit Sub 'Cancel
 
-        If IsError(Inputtedweekinterval) Then
+        If IsError(InputtedDayInterval) Then
             Beep()
             MsgBox("Please enter only a number from 1 to 99", MsgBoxStyle.Exclamation)
         Else
-            If IsNumeric(Inputtedweekinterval) Then
+            If IsNumeric(InputtedDayInterval) Then
                 ' Numeric text is converted to Integer with rounding, e.g. "7.5" becomes 8. Text
-                ' that is not numeric leaves WeekInterval at -1, which sends control back to
+                ' that is not numeric leaves DayInterval at -1, which sends control back to
                 ' Start.
-                WeekInterval = Inputtedweekinterval
+                DayInterval = InputtedDayInterval
             Else
                 Beep()
                 MsgBox("Please enter only a number from 1 to 99", MsgBoxStyle.Exclamation)
@@ -228,11 +228,11 @@ Start:
         End If
         Dim Tempdatetime As DateTime
 
-        If WeekInterval >= 1 And WeekInterval <= 99 Then
-            UpdateIntervalDays_ = WeekInterval
+        If DayInterval >= 1 And DayInterval <= 99 Then
+            UpdateIntervalDays_ = DayInterval
             ' The date comes from now plus the interval, and the time of day from the entered
             ' text. Example: Mon 09:30 with 7 days and "14:00" gives the next Mon at 14:00.
-            alarmtime = Now.AddDays(WeekInterval)
+            alarmtime = Now.AddDays(DayInterval)
             Do
                 UpdateIntervalTimeOfDay_ = InputBox("Enter a time of Day for the Automatic Backup", "Time of Day", "12:00")
                 If UpdateIntervalTimeOfDay_ = "" Then Exit Sub 'Cancel
@@ -249,7 +249,7 @@ Start:
             lclYesORNO = MsgBox("The next backup is every " & UpdateIntervalDays_ & " days." & Chr(13) & "Next update at " & alarmtime.ToString & Chr(13) & Chr(13) & "Is everything correct?", MsgBoxStyle.YesNo, "Exit Quetion")
         Else
             ' A number out of range is refused with the same message; other text had it above.
-            If IsNumeric(Inputtedweekinterval) Then MsgBox("Please enter only a number from 1 to 99", MsgBoxStyle.Exclamation)
+            If IsNumeric(InputtedDayInterval) Then MsgBox("Please enter only a number from 1 to 99", MsgBoxStyle.Exclamation)
             GoTo Start
         End If
         ' "No" repeats both questions. The values already entered have been stored in the fields.
@@ -320,7 +320,7 @@ Start:
         End Try
         'We are good this far.
         'Let's look at the files
-        changedFiles = changedFiles + 1 'One file to check
+        checkedFiles = checkedFiles + 1 'One file to check
         For Each file In sourceDir.GetFiles()
             'Show what file we are checking
             lblFileName.Text = file.Name
@@ -404,15 +404,15 @@ Start:
                     End Try
                 End If
             End If
-            changedFiles = changedFiles + 1
-            lblFeedBack.Text = "Checked " & changedFiles & " files of " & totalFilesInRoot
-            ' changedFiles also counts one per directory visited, and totalFilesInRoot counts
+            checkedFiles = checkedFiles + 1
+            lblFeedBack.Text = "Checked " & checkedFiles & " files of " & totalFilesInRoot
+            ' checkedFiles also counts one per directory visited, and totalFilesInRoot counts
             ' files plus subfolders, so the two can drift apart. Example: a root with 3 files and
             ' 1 subfolder holding 2 files gives a total of 4 + 2 = 6 but ends at 7, so 7 / 6 * 100
             ' = 116, which updateProgressBar caps at 100. The "/" is floating division and is
             ' rounded to Integer for the event. A zero total never reaches here because
             ' RUN_CLICK_MANAGER exits first.
-            RaiseEvent progressLevel(changedFiles / totalFilesInRoot * 100)
+            RaiseEvent progressLevel(checkedFiles / totalFilesInRoot * 100)
             System.Windows.Forms.Application.DoEvents()
             ' DoEvents above is what lets a STOP click set Abort during the run. Exiting returns
             ' only from this level; callers check Abort before each of their remaining subfolders
@@ -499,7 +499,7 @@ Start:
         btnSTOP.Enabled = False
         Abort = False
         totalFilesInRoot = 0
-        changedFiles = 0
+        checkedFiles = 0
         RaiseEvent progressLevel(0)
         'We are done!!
         If Len(ErrorString) > 1 Then MsgBox(ErrorString)
