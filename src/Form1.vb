@@ -289,7 +289,7 @@ Start:
     ''' ProgressBar1 keeps its default Maximum of 100.
     ''' </summary>
     Public Sub updateProgressBar(ByVal val As Integer) Handles Me.progressLevel
-        If val > 100 Then val = 100 'Make sure the value never exceeds the progress bar maximum.
+        If val > ProgressBar1.Maximum Then val = ProgressBar1.Maximum 'Make sure the value never exceeds the progress bar maximum.
         ProgressBar1.Value = val
     End Sub
 
